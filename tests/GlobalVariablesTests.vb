@@ -1,0 +1,24 @@
+Public Class GlobalVariablesTests
+    <Fact>
+    Public Sub SetIfChangedCopiesOnlyRealChanges()
+        Dim target As String = Nothing
+        Assert.False(SetIfChanged(Nothing, target))
+        Assert.True(SetIfChanged("Ann", target))
+        Assert.Equal("Ann", target)
+        Assert.False(SetIfChanged("An" & "n".ToString(), target))
+        Assert.True(SetIfChanged(Nothing, target))
+        Assert.Null(target)
+    End Sub
+
+    <Fact>
+    Public Sub SubscriberHearsRealChangesAndForcedNotices()
+        Dim heard As New List(Of String)
+        SubscribeToPropertyChanged(Sub(name, value) heard.Add($"{name} = {value}"))
+        UserName = "Ann"
+        UserName = "Ann"
+        UserName = "Bob"
+        ForceNotifyPropertyChanged(NameOf(UserName))
+        ForceNotifyPropertyChanged("Unknown")
+        Assert.Equal({"UserName = Ann", "UserName = Bob", "UserName = Bob"}, heard)
+    End Sub
+End Class
