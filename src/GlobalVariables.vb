@@ -24,7 +24,11 @@ Public Module GlobalVariables
     End Function
     
     Friend Sub SubscribeToPropertyChanged(callback As Action(Of String, Object))
-        AddHandler PropertyChanged, Sub(name, value) callback(name, value)
+        AddHandler PropertyChanged, AddressOf callback.Invoke
+    End Sub
+    
+    Friend Sub UnsubscribeFromPropertyChanged(callback As Action(Of String, Object))
+        RemoveHandler PropertyChanged, AddressOf callback.Invoke
     End Sub
     
     Friend Sub ForceNotifyPropertyChanged(propertyName As String)

@@ -13,12 +13,15 @@ Public Class GlobalVariablesTests
     <Fact>
     Public Sub SubscriberHearsRealChangesAndForcedNotices()
         Dim heard As New List(Of String)
-        SubscribeToPropertyChanged(Sub(name, value) heard.Add($"{name} = {value}"))
+        Dim callback As Action(Of String, Object) = Sub(name, value) heard.Add($"{name} = {value}")
+        SubscribeToPropertyChanged(callback)
         UserName = "Ann"
         UserName = "Ann"
         UserName = "Bob"
         ForceNotifyPropertyChanged(NameOf(UserName))
         ForceNotifyPropertyChanged("Unknown")
+        UnsubscribeFromPropertyChanged(callback)
+        UserName = "Cy"
         Assert.Equal({"UserName = Ann", "UserName = Bob", "UserName = Bob"}, heard)
     End Sub
 End Class
