@@ -6,17 +6,17 @@ Public Module GlobalVariables
     Private Event PropertyChanged As PropertyChangedHandler
     
     ''' <summary>
-    ''' Copies value into newValue and returns True only when the two differ; two Nothing values
+    ''' Copies value into target and returns True only when the two differ; two Nothing values
     ''' count as equal.
     ''' </summary>
-    Friend Function SetIfChanged(Of T)(value As T, ByRef newValue As T) As Boolean
-        If value Is Nothing And newValue Is Nothing Then
+    Friend Function SetIfChanged(Of T)(value As T, ByRef target As T) As Boolean
+        If value Is Nothing And target Is Nothing Then
             Return False
-        ElseIf value Is Nothing And newValue IsNot Nothing Then
-            newValue = value
+        ElseIf value Is Nothing And target IsNot Nothing Then
+            target = value
             Return True
-        ElseIf Not value.Equals(newValue) Then 
-            newValue = value
+        ElseIf Not value.Equals(target) Then 
+            target = value
             Return True
         Else
             Return False
